@@ -1,0 +1,87 @@
+' Stand-in for the Composite UI Application Block library: the event broker. Every
+' EventPublication event of a registered object fires its topic, and the topic calls every
+' EventSubscription method of every registered object, in any work item.
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+Namespace Microsoft.Practices.CompositeUI.EventBroker
+
+    Public Class EventTopic
+        Private ReadOnly _subscribers As New List(Of Subscriber)
+
+        Private Class Subscriber
+            Public Target As Object
+            Public Method As MethodInfo
+            Public Context As SynchronizationContext
+        End Class
+
+        Friend Sub AddSubscriber(ByVal target As Object, ByVal method As MethodInfo, ByVal thread As ThreadOption)
+            Dim context As SynchronizationContext = Nothing
+            If thread = ThreadOption.UserInterface Then
+                context = SynchronizationContext.Current
+                If context Is Nothing Then context = New WindowsFormsSynchronizationContext()
+            End If
+            _subscribers.Add(New Subscriber With {.Target = target, .Method = method, .Context = context})
+        End Sub
+
+        Friend Sub RemoveTarget(ByVal target As Object)
+            _subscribers.RemoveAll(Function(s) s.Target Is target)
+        End Sub
+
+        ''' <summary>Calls every subscriber with the sender and arguments of the publication.</summary>
+        Public Sub Fire(ByVal sender As Object, ByVal e As EventArgs)
+            For Each s As Subscriber In _subscribers.ToArray()
+                Dim current As Subscriber = s
+                If current.Context Is Nothing OrElse current.Context Is SynchronizationContext.Current Then
+                    Invoke(current, sender, e)
+                Else
+                    current.Context.Send(Sub(state) Invoke(current, sender, e), Nothing)
+                End If
+            Next
+        End Sub
+
+        Private Shared Sub Invoke(ByVal s As Subscriber, ByVal sender As Object, ByVal e As EventArgs)
+            Try
+                s.Method.Invoke(s.Target, New Object() {sender, e})
+            Catch ex As TargetInvocationException
+                ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            End Try
+        End Sub
+    End Class
+
+    Friend Class EventBrokerService
+        Private ReadOnly _topics As New Dictionary(Of String, EventTopic)
+        Private ReadOnly _handlers As New List(Of KeyValuePair(Of Object, KeyValuePair(Of EventInfo, [Delegate])))
+
+        Public Function Topic(ByVal name As String) As EventTopic
+            If Not _topics.ContainsKey(name) Then _topics(name) = New EventTopic()
+            Return _topics(name)
+        End Function
+
+        Public Sub Register(ByVal target As Object)
+            For Each ev As EventInfo In target.GetType().GetEvents()
+                For Each pub As EventPublicationAttribute In ev.GetCustomAttributes(GetType(EventPublicationAttribute), True)
+                    Dim handler As [Delegate] = [Delegate].CreateDelegate(ev.EventHandlerType, Topic(pub.Topic), GetType(EventTopic).GetMethod("Fire"))
+                    ev.AddEventHandler(target, handler)
+                    _handlers.Add(New KeyValuePair(Of Object, KeyValuePair(Of EventInfo, [Delegate]))(target, New KeyValuePair(Of EventInfo, [Delegate])(ev, handler)))
+                Next
+            Next
+            For Each m As MethodInfo In target.GetType().GetMethods()
+                For Each subscription As EventSubscriptionAttribute In m.GetCustomAttributes(GetType(EventSubscriptionAttribute), True)
+                    Topic(subscription.Topic).AddSubscriber(target, m, subscription.Thread)
+                Next
+            Next
+        End Sub
+
+        Public Sub Unregister(ByVal target As Object)
+            For Each t As EventTopic In _topics.Values
+                t.RemoveTarget(target)
+            Next
+            For Each h In _handlers.FindAll(Function(p) p.Key Is target)
+                h.Value.Key.RemoveEventHandler(target, h.Value.Value)
+                _handlers.Remove(h)
+            Next
+        End Sub
+    End Class
+
+End Namespace
