@@ -573,14 +573,14 @@ Partial Public Class AdvancedSearch
             Dim record As cFamilySearchResult = _presenter.Data.FilteredList.FindFirstInTheList(list)
             If chkPartSketch.Checked = True Then
                 Dim INDX As Integer = grdAdvancedSearch.CurrentRow.Index
-                _presenter.RaiseEventPopUp(record.FFMemberID.Value, True)
+                _presenter.RaiseEventPopUp(record.FFFamilyID.Value, True)
             Else
                 ' Statewide sketch rows and rows without a BFam_ID open the participant popup.
                 ' Otherwise the family record is opened with its agency, clinic and IDs.
                 If Not record.BFam_ID.Equals(Guid.Empty) Then
                     _presenter.SetSearchGuidID(record.BFam_ID, record.FFLocalAgencyID, record.FFClinicID, record.BFam_InvestigatorCd, record.FFMemberID, record.FFFamilyID)
                 Else
-                    _presenter.RaiseEventPopUp(record.FFMemberID.Value, True)
+                    _presenter.RaiseEventPopUp(record.FFFamilyID.Value, True)
                 End If
             End If
         End If

@@ -9,7 +9,7 @@ Public Class ModuleController
 
     ''' <summary>
     ''' Translators are registered first so the presenter's Translate call can find them for any
-    ''' search. The other steps are currently empty.
+    ''' search. AddViews adds the window workspace of the statewide popup; the other steps are empty.
     ''' </summary>
     Public Overrides Sub Run()
 
@@ -33,7 +33,7 @@ Public Class ModuleController
 
     'Add Views/Work Spaces to the Work Item here
     Private Sub AddViews()
-
+        WorkItem.Workspaces.Add(New WinForms.WindowWorkspace(), "StateWidePopupWorkspace")
     End Sub
     <EventSubscription("nodeClinicServicesSearchAdvanced", Thread:=ThreadOption.UserInterface)> _
     Public Sub OnShowAdvancedSearch(ByVal sender As Object, ByVal e As EventArgs)
@@ -48,6 +48,18 @@ Public Class ModuleController
             ' exception type and stack trace are not kept.
             Throw (New ArgumentException(ex.Message))
         End Try
+    End Sub
+    ''' <summary>
+    ''' Opens the statewide sketch popup on the chosen family, with the search presenter's results.
+    ''' </summary>
+    <EventSubscription("StateWideSketchPopUp", Thread:=ThreadOption.UserInterface)> _
+    Public Sub OnStateWideSketchPopUp(ByVal sender As Object, ByVal e As Infrastructure.Interface.EventArgs(Of Integer, Boolean))
+        WorkItem.State("FamilyId") = e.Data1
+        Dim presenter As StateWidePopupPresenter = WorkItem.Items.AddNew(Of StateWidePopupPresenter)()
+        presenter.data = CType(sender, AdvancedSearchViewPresenter).data
+        Dim view As New StateWideSketchPopupView
+        view.Presenter = presenter
+        WorkItem.Workspaces("StateWidePopupWorkspace").Show(view)
     End Sub
     Private Sub RegisterEntityTranslators()
         ' set up the translator service by registering translators

@@ -13,6 +13,7 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
             Public Target As Object
             Public Method As MethodInfo
             Public Context As SynchronizationContext
+            Public ThreadId As Integer
         End Class
 
         Friend Sub AddSubscriber(ByVal target As Object, ByVal method As MethodInfo, ByVal thread As ThreadOption)
@@ -21,7 +22,7 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
                 context = SynchronizationContext.Current
                 If context Is Nothing Then context = New WindowsFormsSynchronizationContext()
             End If
-            _subscribers.Add(New Subscriber With {.Target = target, .Method = method, .Context = context})
+            _subscribers.Add(New Subscriber With {.Target = target, .Method = method, .Context = context, .ThreadId = System.Threading.Thread.CurrentThread.ManagedThreadId})
         End Sub
 
         Friend Sub RemoveTarget(ByVal target As Object)
@@ -32,7 +33,7 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
         Public Sub Fire(ByVal sender As Object, ByVal e As EventArgs)
             For Each s As Subscriber In _subscribers.ToArray()
                 Dim current As Subscriber = s
-                If current.Context Is Nothing OrElse current.Context Is SynchronizationContext.Current Then
+                If current.Context Is Nothing OrElse current.ThreadId = System.Threading.Thread.CurrentThread.ManagedThreadId Then
                     Invoke(current, sender, e)
                 Else
                     current.Context.Send(Sub(state) Invoke(current, sender, e), Nothing)

@@ -1,0 +1,28 @@
+' Stand-in for the clinic server's database: the one data file shipped beside this assembly.
+
+''' <summary>Loads ClinicServerData.xml from the folder of this assembly.</summary>
+Public NotInheritable Class ClinicServerData
+    Private Shared _shared As DataSet
+    Private Shared ReadOnly _lock As New Object
+
+    Private Sub New()
+    End Sub
+
+    ''' <summary>The data file, loaded once; the services' parameterless constructors use it.</summary>
+    Public Shared ReadOnly Property SharedData As DataSet
+        Get
+            SyncLock _lock
+                If _shared Is Nothing Then _shared = Load()
+                Return _shared
+            End SyncLock
+        End Get
+    End Property
+
+    ''' <summary>A fresh copy of the data file, for a caller that wants to change it alone.</summary>
+    Public Shared Function Load() As DataSet
+        Dim folder As String = Path.GetDirectoryName(GetType(ClinicServerData).Assembly.Location)
+        Dim data As New DataSet
+        data.ReadXml(Path.Combine(folder, "ClinicServerData.xml"), XmlReadMode.ReadSchema)
+        Return data
+    End Function
+End Class
