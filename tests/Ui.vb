@@ -63,6 +63,27 @@ Public Module Ui
         Return CType(target.GetType().GetField(name, flags).GetValue(target), T)
     End Function
 
+    ''' <summary>Types the names into the screen and presses Search.</summary>
+    Public Sub Search(ByVal screen As AdvancedSearch, ByVal lastName As String, Optional ByVal firstName As String = "")
+        Field(Of TextBox)(screen, "txtLastName").Text = lastName
+        Field(Of TextBox)(screen, "txtFirstName").Text = firstName
+        Click(Field(Of Button)(screen, "btnSearch"))
+    End Sub
+
+    ''' <summary>The shown values of one grid column, top to bottom.</summary>
+    Public Function Cells(ByVal screen As AdvancedSearch, ByVal column As String) As List(Of String)
+        Return Field(Of DataGridView)(screen, "grdAdvancedSearch").Rows.Cast(Of DataGridViewRow)() _
+            .Select(Function(r) Convert.ToString(r.Cells(column).Value)).ToList()
+    End Function
+
+    Public Function Messages(ByVal shell As ShellForm) As List(Of String)
+        Return shell.lstMessages.Items.Cast(Of String)().ToList()
+    End Function
+
+    Public Function MessageText(ByVal number As Integer, Optional ByVal label As String = "") As String
+        Return New ClinicServer.ErrorMessageStandIn().GetErrorMessage(number).PublicErrorDc.Replace("{0}", label)
+    End Function
+
     Public Sub Click(ByVal button As Button)
         button.PerformClick()
         Application.DoEvents()

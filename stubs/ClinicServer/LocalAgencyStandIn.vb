@@ -3,7 +3,11 @@ Imports TALMEBEX.Infrastructure.Interface.BusinessEntities
 Imports TALMEBEX.LAClinicCountiesController.Interface.BusinessEntities
 Imports TALMEBEX.LAClinicCountiesController.Interface.Services
 
-''' <summary>Every agency of the Agency table, each with its rows of the Clinic table.</summary>
+''' <summary>
+''' Every agency of the Agency table, each with its rows of the Clinic table. The blank agency
+''' that addBlank puts first holds one blank clinic, so a clinic list bound to it has its blank
+''' entry too.
+''' </summary>
 Public Class LocalAgencyStandIn
     Implements ILocalAgencyService
 
@@ -19,7 +23,10 @@ Public Class LocalAgencyStandIn
 
     Public Function GetMyLocalAgencies(ByVal addBlank As Boolean) As ClientList(Of cLocalAgency) Implements ILocalAgencyService.GetMyLocalAgencies
         Dim agencies As New ClientList(Of cLocalAgency)
-        If addBlank Then agencies.Add(New cLocalAgency)
+        If addBlank Then
+            agencies.Add(New cLocalAgency)
+            agencies(0).cClinicListList.Add(New cClinicList)
+        End If
         For Each row As DataRow In _data.Tables("Agency").Rows
             Dim agency As New cLocalAgency With {.ID = CType(row("ID"), Guid), .LANumberInString = CStr(row("LANumber"))}
             For Each clinic As DataRow In _data.Tables("Clinic").Rows
