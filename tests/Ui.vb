@@ -56,6 +56,17 @@ Public Module Ui
         Return shell.MainWorkspace.Controls.OfType(Of AdvancedSearch)().Last()
     End Function
 
+    ''' <summary>The open form of type T, also when it sits inside another window.</summary>
+    Public Function OpenForm(Of T As Form)() As T
+        Dim all As New List(Of Control)(Application.OpenForms.Cast(Of Control)())
+        For i As Integer = 0 To Integer.MaxValue
+            If i >= all.Count Then Return Nothing
+            If TypeOf all(i) Is T AndAlso Not all(i).IsDisposed Then Return CType(all(i), T)
+            all.AddRange(all(i).Controls.Cast(Of Control)())
+        Next
+        Return Nothing
+    End Function
+
     Public Function Field(Of T)(ByVal target As Object, ByVal name As String) As T
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
         Dim withEventsField As PropertyInfo = target.GetType().GetProperty(name, flags)
