@@ -9,15 +9,7 @@ Imports TALMEBEX.Services.ClinicServices.BusinessObjects
 Public Class ClinicProxyStandIn
     Implements IClinicProxyService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     ''' <summary>Every member of each family that has a matching member.</summary>
     Public Function AdvancedSearch(ByVal laid As Integer?, ByVal clinicid As Integer?, ByVal soundex As Boolean, _

@@ -8,7 +8,7 @@ Public NotInheritable Class ClinicServerData
     Private Sub New()
     End Sub
 
-    ''' <summary>The data file, loaded once; the services' parameterless constructors use it.</summary>
+    ''' <summary>The data file, loaded once; every stand-in reads it.</summary>
     Public Shared ReadOnly Property SharedData As DataSet
         Get
             SyncLock _lock
@@ -18,8 +18,7 @@ Public NotInheritable Class ClinicServerData
         End Get
     End Property
 
-    ''' <summary>A fresh copy of the data file, for a caller that wants to change it alone.</summary>
-    Public Shared Function Load() As DataSet
+    Private Shared Function Load() As DataSet
         Dim folder As String = Path.GetDirectoryName(GetType(ClinicServerData).Assembly.Location)
         Dim data As New DataSet
         data.ReadXml(Path.Combine(folder, "ClinicServerData.xml"), XmlReadMode.ReadSchema)

@@ -5,15 +5,7 @@ Imports TALMEBEX.CodeController.Interface.Services
 Public Class CodeStandIn
     Implements ICodeService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     Public Function GetCodeDescription(ByVal codeType As Integer, ByVal code As String) As String Implements ICodeService.GetCodeDescription
         For Each row As DataRow In _data.Tables("Code").Rows

@@ -6,15 +6,7 @@ Imports TALMEBEX.ErrorMessageController.Interface.Services
 Public Class ErrorMessageStandIn
     Implements IErrorMessageService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     Public Function GetErrorMessage(ByVal number As Integer) As cErrorMessage Implements IErrorMessageService.GetErrorMessage
         Dim message As New cErrorMessage With {.PublicErrorDc = String.Empty}

@@ -11,15 +11,7 @@ Imports TALMEBEX.LAClinicCountiesController.Interface.Services
 Public Class LocalAgencyStandIn
     Implements ILocalAgencyService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     Public Function GetMyLocalAgencies(ByVal addBlank As Boolean) As ClientList(Of cLocalAgency) Implements ILocalAgencyService.GetMyLocalAgencies
         Dim agencies As New ClientList(Of cLocalAgency)

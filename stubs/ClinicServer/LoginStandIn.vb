@@ -8,15 +8,7 @@ Imports TALMEBEX.Services.ClinicServices.Security
 Public Class LoginStandIn
     Implements ILoginService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     Public Function GetUserApplicationSetting() As cUserApplicationSetting Implements ILoginService.GetUserApplicationSetting
         Dim user As DataRow = _data.Tables("User").Rows(0)

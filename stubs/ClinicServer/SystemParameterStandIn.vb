@@ -6,15 +6,7 @@ Imports TALMEBEX.SystemParameterController.Interface.Services
 Public Class SystemParameterStandIn
     Implements ISystemParameterService
 
-    Private ReadOnly _data As DataSet
-
-    Public Sub New()
-        Me.New(ClinicServerData.SharedData)
-    End Sub
-
-    Public Sub New(ByVal data As DataSet)
-        _data = data
-    End Sub
+    Private ReadOnly _data As DataSet = ClinicServerData.SharedData
 
     Public Function GetSystemParameter(ByVal name As String) As cSystemParameter Implements ISystemParameterService.GetSystemParameter
         For Each row As DataRow In _data.Tables("Parameter").Rows

@@ -52,7 +52,13 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
 
     Friend Class EventBrokerService
         Private ReadOnly _topics As New Dictionary(Of String, EventTopic)
-        Private ReadOnly _handlers As New List(Of KeyValuePair(Of Object, KeyValuePair(Of EventInfo, [Delegate])))
+        Private ReadOnly _publications As New List(Of Publication)
+
+        Private Class Publication
+            Public Target As Object
+            Public [Event] As EventInfo
+            Public Handler As [Delegate]
+        End Class
 
         Public Function Topic(ByVal name As String) As EventTopic
             If Not _topics.ContainsKey(name) Then _topics(name) = New EventTopic()
@@ -64,7 +70,7 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
                 For Each pub As EventPublicationAttribute In ev.GetCustomAttributes(GetType(EventPublicationAttribute), True)
                     Dim handler As [Delegate] = [Delegate].CreateDelegate(ev.EventHandlerType, Topic(pub.Topic), GetType(EventTopic).GetMethod("Fire"))
                     ev.AddEventHandler(target, handler)
-                    _handlers.Add(New KeyValuePair(Of Object, KeyValuePair(Of EventInfo, [Delegate]))(target, New KeyValuePair(Of EventInfo, [Delegate])(ev, handler)))
+                    _publications.Add(New Publication With {.Target = target, .Event = ev, .Handler = handler})
                 Next
             Next
             For Each m As MethodInfo In target.GetType().GetMethods()
@@ -78,9 +84,9 @@ Namespace Microsoft.Practices.CompositeUI.EventBroker
             For Each t As EventTopic In _topics.Values
                 t.RemoveTarget(target)
             Next
-            For Each h In _handlers.FindAll(Function(p) p.Key Is target)
-                h.Value.Key.RemoveEventHandler(target, h.Value.Value)
-                _handlers.Remove(h)
+            For Each p As Publication In _publications.FindAll(Function(x) x.Target Is target)
+                p.Event.RemoveEventHandler(target, p.Handler)
+                _publications.Remove(p)
             Next
         End Sub
     End Class

@@ -16,7 +16,7 @@ Namespace Microsoft.Practices.CompositeUI.WinForms
         Inherits Panel
         Implements IWorkspace
 
-        Public Sub Show(ByVal smartPart As Object) Implements IWorkspace.Show
+        Public Overloads Sub Show(ByVal smartPart As Object) Implements IWorkspace.Show
             Dim view As Control = CType(smartPart, Control)
             view.Dock = DockStyle.Fill
             If TypeOf view Is Form Then CType(view, Form).FormBorderStyle = FormBorderStyle.None
