@@ -128,30 +128,30 @@ Namespace Infrastructure.Control
     Public Class WICExtender
         Inherits Component
 
-        Private ReadOnly _settings As New Dictionary(Of String, Object)
+        Private ReadOnly _settings As New Dictionary(Of Tuple(Of System.Windows.Forms.Control, String), Object)
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
 
         Public Sub SetNeverResize(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
-            _settings(control.GetHashCode() & "NeverResize") = value
+            _settings(Tuple.Create(control, "NeverResize")) = value
         End Sub
 
         Public Sub SetRequired(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
-            _settings(control.GetHashCode() & "Required") = value
+            _settings(Tuple.Create(control, "Required")) = value
         End Sub
 
         Public Sub SetCanBeNegative(ByVal control As System.Windows.Forms.Control, ByVal value As Boolean)
-            _settings(control.GetHashCode() & "CanBeNegative") = value
+            _settings(Tuple.Create(control, "CanBeNegative")) = value
         End Sub
 
         Public Sub SetIntegerLength(ByVal control As System.Windows.Forms.Control, ByVal value As Byte)
-            _settings(control.GetHashCode() & "IntegerLength") = value
+            _settings(Tuple.Create(control, "IntegerLength")) = value
         End Sub
 
         Public Sub SetValueType(ByVal control As System.Windows.Forms.Control, ByVal value As AcceptedType)
-            _settings(control.GetHashCode() & "ValueType") = value
+            _settings(Tuple.Create(control, "ValueType")) = value
         End Sub
 
         Public Sub CleanUp()
