@@ -513,6 +513,7 @@ Partial Public Class AdvancedSearch
                 ' to run.
                 If dtmBirthDate.Value.Date <> Date.MinValue Then
                     If _presenter.ValidateDate(dtmBirthDate.Value) Then
+                        EnableShowAllFamilyCheckbox()
                         IsValidate = True
                     End If
                 Else
@@ -653,7 +654,7 @@ Partial Public Class AdvancedSearch
        ByVal e As CancelEventArgs) Handles txtZipCode.Validating
 
         ' In popup validation mode, OK keeps focus in the field and Cancel empties it. Otherwise
-        ' the full CheckValues pass runs and reports its own messages.
+        ' a filled-in field runs the full CheckValues pass, which reports its own messages.
         If _ValidationPopupMode Then
 
             Select Case txtZipCode.Text.Trim.Length
@@ -672,7 +673,7 @@ Partial Public Class AdvancedSearch
                     End If
             End Select
 
-        Else
+        ElseIf txtZipCode.Text.Trim.Length > 0 Then
             CheckValues()
 
         End If
@@ -701,7 +702,7 @@ Partial Public Class AdvancedSearch
 
             End Select
 
-        Else
+        ElseIf txtPhone.Text.Trim.Length > 0 Then
             CheckValues()
 
         End If
