@@ -74,14 +74,14 @@ Public Class StateWidePopupPresenter
             ' duplicates.
             data.StateWideFilteredList.Clear()
 
-            Dim tempFFSevisFamapplFamily As Integer
+            Dim familyId As Integer
 
             ' CType throws if the stored value cannot convert to an Integer.
-            tempFFSevisFamapplFamily = CType(WorkItem.State("FamilyId"), Integer)
+            familyId = CType(WorkItem.State("FamilyId"), Integer)
 
             For Each entity As cFamilySearchResult In data.FilteredList
 
-                If entity.FFFamilyID = tempFFSevisFamapplFamily Then
+                If entity.FFFamilyID = familyId Then
                     data.StateWideFilteredList.Add(entity)
                 End If
             Next

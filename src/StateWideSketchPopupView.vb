@@ -60,7 +60,7 @@ Public Class StateWideSketchPopupView
             ' Give a reference of this view instance to the presenter.
             ' This will allow the presenter to access the view 
             ' through an abstract interface (good decoupling).
-            _presenter.View = CType(Me, IStateWidePopup)
+            _presenter.View = Me
         End Set
     End Property
 
