@@ -78,8 +78,8 @@ Public Class AdvancedSearchViewPresenter
                 If Not IsNothing(LoginService) Then
                     Dim _ConfiguredLAID As Guid
                     Dim _ConfiguredClinicID As Guid
-                    _ConfiguredLAID = CType(LoginService, LoginController.Interface.Services.ILoginService).GetUserApplicationSetting().LAID
-                    _ConfiguredClinicID = CType(LoginService, LoginController.Interface.Services.ILoginService).GetUserApplicationSetting().ClinicID
+                    _ConfiguredLAID = LoginService.GetUserApplicationSetting().LAID
+                    _ConfiguredClinicID = LoginService.GetUserApplicationSetting().ClinicID
 
                     ' Access is checked against the agency and clinic configured for the
                     ' login, not against the selected family's agency or clinic.
@@ -194,10 +194,7 @@ Public Class AdvancedSearchViewPresenter
                 ByVal aliasname As Object, ByVal waitinglist As Object, ByVal lastname As Object, _
                 ByVal firstname As Object, ByVal birthdate As Object, ByVal zip As Object, ByVal areacode As Object, _
                 ByVal phonenbr As Object, ByVal searchoption As Object)
-        Dim _EM As ErrorMessageController.Interface.Services.IErrorMessageService
-        _EM = Me.WorkItem.Services.Get(Of ErrorMessageController.Interface.Services.IErrorMessageService)()
-        Dim errors As New Infrastructure.Interface.BusinessEntities.ClientList(Of ErrorMessageController.Interface.BusinessEntities.cErrorMessage)
-        Dim advancedSearchService As Services.ClinicServices.BusinessObjects.FamilySearchNonSimpleDatasetEntity
+        Dim searchResults As Services.ClinicServices.BusinessObjects.FamilySearchNonSimpleDatasetEntity
 
         RaiseEvent ShowStatusMessage(Me, New TALMEBEX.Infrastructure.Interface.EventArgs(Of String)("Loading Data..."))
         ' DoEvents lets the status text and cursor repaint before the search call blocks the
@@ -206,14 +203,14 @@ Public Class AdvancedSearchViewPresenter
         Me.View.SetCursor(Windows.Forms.Cursors.WaitCursor)
 
         If (searchoption = "AdvSrch") Then
-            advancedSearchService = _advancedSearchService.AdvancedSearch _
+            searchResults = _advancedSearchService.AdvancedSearch _
                                     (laid, clinicid, _
                                     soundex, aliasname, _
                                     waitinglist, lastname, _
                                     firstname, birthdate, zip, _
                                     areacode, phonenbr)
         Else
-            advancedSearchService = _advancedSearchService.ParticipantSketchSearch(laid, clinicid, _
+            searchResults = _advancedSearchService.ParticipantSketchSearch(laid, clinicid, _
                                     soundex, waitinglist, _
                                     lastname, firstname, _
                                     birthdate, zip, areacode, phonenbr, 0)
@@ -221,7 +218,7 @@ Public Class AdvancedSearchViewPresenter
 
         ' This needs the translators that ModuleController registers in
         ' RegisterEntityTranslators.
-        _advancedSearchEntity = _translator.Translate(Of cFamilySearchNonSimpleDatasetEntity)(advancedSearchService)
+        _advancedSearchEntity = _translator.Translate(Of cFamilySearchNonSimpleDatasetEntity)(searchResults)
         For Each r As cFamilySearchResult In _advancedSearchEntity.cFamilySearchResultList
             ' DisplayName reads the system parameter again for every row.
             r.DisplayName = DisplayName
