@@ -29,7 +29,7 @@ Partial Public Class AdvancedSearch
     Dim areacode As String = Nothing
     Dim phoneno As String = Nothing
     Dim partsketch As Boolean
-    Dim boolvalue As Boolean
+    Dim hasCriterion As Boolean
     Dim searchoption As String = Nothing
     Dim hasbinded As Boolean
     Dim _ValidationPopupMode As Boolean = False
@@ -163,11 +163,11 @@ Partial Public Class AdvancedSearch
     ''' <remarks></remarks>
     Public Sub BindFilteredList() Implements IAdvancedSearchView.BindFilteredList
         Dim Result_Table As New DataTable
-        Dim mlist As List(Of String)
+        Dim columnNames As List(Of String)
 
         If _presenter.Data.FilteredList.Count > 0 Then
             Dim props() As PropertyInfo = _presenter.Data.FilteredList(0).GetType.GetProperties
-            mlist = New List(Of String)
+            columnNames = New List(Of String)
 
             For Each p As PropertyInfo In props
                 Dim ptype As String = p.PropertyType.Name.ToString()
@@ -192,20 +192,20 @@ Partial Public Class AdvancedSearch
                 ' Only a bare "System." name is built, for example "System.Int32". A property
                 ' typed Hashtable gets a plain String column through the Else branch.
                 ptype = "System." + ptype
-                Dim mstype As Type = Type.GetType(ptype)
+                Dim columnType As Type = Type.GetType(ptype)
                 If ptype <> "System.Hashtable" Then
-                    Result_Table.Columns.Add(p.Name, mstype)
-                    mlist.Add(p.Name)
+                    Result_Table.Columns.Add(p.Name, columnType)
+                    columnNames.Add(p.Name)
                 Else
                     Result_Table.Columns.Add(p.Name)
-                    mlist.Add(p.Name)
+                    columnNames.Add(p.Name)
                 End If
             Next
 
             For Each m As cFamilySearchResult In _presenter.Data.FilteredList
-                ' The values come back in mlist order, which matches the column order added above,
-                ' so each row lines up with its columns.
-                Dim values() As Object = getValues(mlist, m)
+                ' The values come back in columnNames order, which matches the column order added
+                ' above, so each row lines up with its columns.
+                Dim values() As Object = getValues(columnNames, m)
                 Result_Table.Rows.Add(values)
             Next
 
@@ -265,20 +265,20 @@ Partial Public Class AdvancedSearch
     ''' <remarks></remarks>
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
 
-        Dim noLastName, noFirstName As Integer
+        Dim lastNameWildcards, firstNameWildcards As Integer
         _clearclicked = False
 
-        noFirstName = InstrCount(txtFirstName.Text, "%")
-        noLastName = InstrCount(txtLastName.Text, "%")
+        firstNameWildcards = InstrCount(txtFirstName.Text, "%")
+        lastNameWildcards = InstrCount(txtLastName.Text, "%")
 
         ' Each name may hold at most one "%" wildcard. Two or more in either name stops the search
         ' with the wildcard message.
-        If noFirstName = 0 Or noFirstName = 1 Then
+        If firstNameWildcards = 0 Or firstNameWildcards = 1 Then
 
-            If noLastName = 0 Or noLastName = 1 Then
+            If lastNameWildcards = 0 Or lastNameWildcards = 1 Then
                 ' Soundex does not accept wildcards at all, so a single "%" in either name is
                 ' rejected when Soundex is checked.
-                If chkSondex.Checked = True AndAlso (noFirstName >= 1 Or noLastName >= 1) Then
+                If chkSondex.Checked = True AndAlso (firstNameWildcards >= 1 Or lastNameWildcards >= 1) Then
                     _presenter.validateWildCardforsoundex()
                     Exit Sub
                 Else
@@ -429,35 +429,35 @@ Partial Public Class AdvancedSearch
         Dim errormgs As New ClientList(Of cErrorMessage)
         Dim IsValidate As Boolean = False
         ClearLocalvariables()
-        boolvalue = False
+        hasCriterion = False
 
         ' Index 0 means no agency. The ID is taken from the displayed LA number text, not from the
         ' ValueMember.
         If cboLocalAgency.SelectedIndex > 0 Then
             laId = Convert.ToInt32(cboLocalAgency.Text)
-            boolvalue = True
+            hasCriterion = True
         End If
 
         If Not cboClinic.Text.Equals(String.Empty) AndAlso cboClinic.SelectedIndex >= 0 Then
             clinicId = Convert.ToInt32(cboClinic.Text)
-            boolvalue = True
+            hasCriterion = True
         End If
 
         If txtLastName.Text.Trim.Length > 0 Then
             lastname = txtLastName.Text.Trim
-            boolvalue = True
+            hasCriterion = True
         End If
 
         If txtFirstName.Text.Trim.Length > 0 Then
             firstname = txtFirstName.Text.Trim
-            boolvalue = True
+            hasCriterion = True
         End If
 
         aliasname = chkAliasName.Checked
 
         If dtmBirthDate.NullableValue.HasValue Then
             dob = dtmBirthDate.Value.ToString("MM/dd/yyyy")
-            boolvalue = True
+            hasCriterion = True
         End If
         soundex = chkSondex.Checked
 
@@ -468,7 +468,7 @@ Partial Public Class AdvancedSearch
             Case 5
                 If IsNumeric(txtZipCode.Text) Then
                     zipcode = txtZipCode.Text
-                    boolvalue = True
+                    hasCriterion = True
                 Else
                     _presenter.AddErrorMessage(errormgs, 9056, "ZIP Code")
                 End If
@@ -484,7 +484,7 @@ Partial Public Class AdvancedSearch
                 If IsNumeric(txtPhone.Text) Then
                     areacode = txtPhone.Text.Substring(0, 3)
                     phoneno = txtPhone.Text.Substring(3, 7)
-                    boolvalue = True
+                    hasCriterion = True
                 Else
                     _presenter.AddErrorMessage(errormgs, 9055, "Primary Phone Number")
                 End If
@@ -504,11 +504,11 @@ Partial Public Class AdvancedSearch
 
         IsValidate = False
 
-        ' boolvalue stays False when no agency, clinic, name, birth date, ZIP Code or phone was
+        ' hasCriterion stays False when no agency, clinic, name, birth date, ZIP Code or phone was
         ' given. The alias, Soundex and sketch checkboxes alone do not count as a criterion, so
         ' the form is cleared and the no-criteria message is shown.
         If _presenter.Validate(errormgs) Then
-            If boolvalue Then
+            If hasCriterion Then
                 ' Date.MinValue means no birth date was entered, so there is no date range check
                 ' to run.
                 If dtmBirthDate.Value.Date <> Date.MinValue Then
@@ -573,7 +573,6 @@ Partial Public Class AdvancedSearch
             list.Add("FFMemberID", memberID)
             Dim record As cFamilySearchResult = _presenter.Data.FilteredList.FindFirstInTheList(list)
             If chkPartSketch.Checked = True Then
-                Dim INDX As Integer = grdAdvancedSearch.CurrentRow.Index
                 _presenter.RaiseEventPopUp(record.FFFamilyID.Value, True)
             Else
                 ' Statewide sketch rows and rows without a BFam_ID open the participant popup.
@@ -598,8 +597,6 @@ Partial Public Class AdvancedSearch
     Private Sub grdAdvancedSearch_ColumnHeaderMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdAdvancedSearch.ColumnHeaderMouseClick
         If grdAdvancedSearch.RowCount > 0 Then
             Dim clickedcolumn As Integer = e.ColumnIndex
-            Dim strtext As String = ""
-            strtext = grdAdvancedSearch.Columns(clickedcolumn).DataPropertyName
             Dim clickcolltext As String = grdAdvancedSearch.Columns(clickedcolumn).DataPropertyName
             clickeditems.Add(clickcolltext)
             Dim itemcount As Integer = clickeditems.Count
