@@ -322,7 +322,7 @@ Partial Public Class AdvancedSearch
     End Function
 
     Private Sub ShowSearchCriteria()
-        _searchresult = _presenter.SearchResult
+        _maxSearchResults = _presenter.MaxSearchResults
         _diplayname = _presenter.DisplayName
     End Sub
 
@@ -559,7 +559,7 @@ Partial Public Class AdvancedSearch
     Dim dView As New System.Data.DataView
     Dim _diplayname As String
     Dim _clearclicked As Boolean = False
-    Private _searchresult As Integer
+    Private _maxSearchResults As Integer
 
     Private Sub grdAdvancedSearch_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdAdvancedSearch.CellContentClick
         Dim list As New Hashtable

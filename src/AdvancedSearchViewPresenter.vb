@@ -136,7 +136,7 @@ Public Class AdvancedSearchViewPresenter
             _codelocalagencyService = value
         End Set
     End Property
-    Public ReadOnly Property SearchResult() As Integer
+    Public ReadOnly Property MaxSearchResults() As Integer
         Get
 
             ' The MaxSearchResults parameter must hold an integer value. Reading Value on an
@@ -278,7 +278,7 @@ Public Class AdvancedSearchViewPresenter
 
         Dim Errors As New Infrastructure.Interface.BusinessEntities.ClientList(Of ErrorMessageController.Interface.BusinessEntities.cErrorMessage)
 
-        If resultcount > SearchResult Then
+        If resultcount > MaxSearchResults Then
 
             Dim Error9029 As ErrorMessageController.Interface.BusinessEntities.cErrorMessage
 
